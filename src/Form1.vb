@@ -402,9 +402,9 @@ Public Class Form1
 
         If overflowC > 0 Then
             Label6.Text = "あふれ検出された数は" & "　" & CStr(overflowC) & "　箇所でした。"
-            ' Rows.Clear leaves the blank new row in place (AllowUserToAddRows is at its default).
-            ' Adding ac - 1 rows therefore gives exactly ac rows to fill.
-            For i = 1 To ac - 1     '　データグリッドビュー１に行を追加
+            ' AllowUserToAddRows is off, so Rows.Clear leaves no rows (Mono drops values set on the
+            ' blank new row). Adding ac rows therefore gives exactly ac rows to fill.
+            For i = 1 To ac         '　データグリッドビュー１に行を追加
                 DataGridView1.Rows.Add()
             Next i
 
@@ -448,7 +448,6 @@ Public Class Form1
         exitFlag = 0
 
         Me.Close()
-        Me.Dispose()
     End Sub
 
     Private Sub Form1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
@@ -607,8 +606,8 @@ Public Class Form1
                 Exit Sub
             End If
 
-            ' An empty or cleared grid has only the blank new row, whose Nothing value equals ""
-            ' in VB. DoEvents during a scan can deliver clicks here while the grid is empty.
+            ' A first cell still at Nothing equals "" in VB. DoEvents during a scan can deliver
+            ' clicks here while the rows are being filled.
             If DataGridView1.Rows(0).Cells(0).Value = "" Then      '最初のセルが空白なら、何もしない（クリア中）
                 Exit Sub
             End If
@@ -1073,7 +1072,7 @@ Public Class Form1
         Loop
 
         If TypeName(parentItem) = "MasterSpread" Then          'マスタースプレッドであれば
-            myDocument.LayoutWindows.Item(1).activespread = (myDocument.MasterSpreads.Item(parentItem.index))
+            myDocument.LayoutWindows.Item(1).activespread = (myDocument.MasterSpreads.Item(parentItem.index + 1))
         End If
 
         ' pageOffset here is the value left by the previous call. Load and Disposed set it to 1.
@@ -1102,7 +1101,7 @@ Public Class Form1
                 myDocument.LayoutWindows.Item(1).ActiveSpread = myDocument.MasterSpreads.Item(parentItem.Index)
                 masterFlag = 1
             Else
-                myDocument.LayoutWindows.Item(1).ActiveSpread = myDocument.Spreads.Item(parentItem.Index)
+                myDocument.LayoutWindows.Item(1).ActiveSpread = myDocument.Spreads.Item(parentItem.Index + 1)
                 masterFlag = 0
             End If
 
@@ -1112,11 +1111,11 @@ Public Class Form1
             pageOffset = parentItem.DocumentOffset
             If pageOffset = 0 Then       'ドキュメントが片ページ始まりであれば
                 parentItem = parentItem.Parent
-                myDocument.LayoutWindows.Item(1).activespread = myDocument.MasterSpreads.Item(parentItem.index)
+                myDocument.LayoutWindows.Item(1).activespread = myDocument.MasterSpreads.Item(parentItem.index + 1)
                 masterFlag = 1
             Else
                 If masterFlag = 1 Then
-                    myDocument.LayoutWindows.Item(1).activepage = myDocument.Pages.Item(pageOffset)
+                    myDocument.LayoutWindows.Item(1).activepage = myDocument.Pages.Item(pageOffset + 1)
                     masterFlag = 0
                 End If
             End If

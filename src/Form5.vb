@@ -8,6 +8,7 @@ Public Class Form5
 
     Private Sub Form5_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.Refresh()
+        Application.DoEvents()
         System.Threading.Thread.Sleep(5000)
         Me.Refresh()
         Me.Hide()
@@ -88,6 +89,8 @@ Public Class Form5
                 End Select
 
             Case PlatformID.Unix
+                'Mono（Linux）での実行
+                JudgeOS = 1
 
             Case PlatformID.Win32S
 
