@@ -114,6 +114,11 @@ Public Class Document
     Private ReadOnly pageHeight As Double
 
     Friend Sub New(ByVal path As String)
+        Spreads = New Objects(spreadList)
+        MasterSpreads = New Objects(masterList)
+        Pages = New Objects(pageList)
+        TextFrames = New Objects(frames)
+        AllPageItems = New Objects(allItems)
         Dim xml As New XmlDocument()
         xml.Load(path)
         Name = xml.DocumentElement.GetAttribute("name")
@@ -172,34 +177,10 @@ Public Class Document
     Public ReadOnly Property LayoutWindows() As Objects
 
     Public ReadOnly Property Spreads() As Objects
-        Get
-            Return New Objects(spreadList)
-        End Get
-    End Property
-
     Public ReadOnly Property MasterSpreads() As Objects
-        Get
-            Return New Objects(masterList)
-        End Get
-    End Property
-
     Public ReadOnly Property Pages() As Objects
-        Get
-            Return New Objects(pageList)
-        End Get
-    End Property
-
     Public ReadOnly Property TextFrames() As Objects
-        Get
-            Return New Objects(frames)
-        End Get
-    End Property
-
     Public ReadOnly Property AllPageItems() As Objects
-        Get
-            Return New Objects(allItems)
-        End Get
-    End Property
 
     ''' <summary>The selected objects, as a 1-based array.</summary>
     Public ReadOnly Property Selection() As Object
@@ -231,22 +212,15 @@ Public Class Spread
     Friend Sub New(ByVal el As XmlElement, ByVal document As Document, ByVal index As Integer)
         MyBase.New(IdOf(el), document)
         Me.Index = index
+        Pages = New Objects(pageList)
+        AllPageItems = New Objects(items)
     End Sub
 
     ''' <summary>Zero-based position among the document's spreads, or master spreads.</summary>
     Public ReadOnly Property Index() As Integer
 
     Public ReadOnly Property Pages() As Objects
-        Get
-            Return New Objects(pageList)
-        End Get
-    End Property
-
     Public ReadOnly Property AllPageItems() As Objects
-        Get
-            Return New Objects(items)
-        End Get
-    End Property
 End Class
 
 Public Class MasterSpread
@@ -296,6 +270,7 @@ Public MustInherit Class TextHolder
     Protected Sub New(ByVal el As XmlElement, ByVal parent As Object, ByVal document As Document)
         MyBase.New(IdOf(el), parent)
         Me.document = document
+        Tables = New Objects(tableList, document.tables)
         text = ""
         For Each node As XmlNode In el.ChildNodes
             If node.NodeType = XmlNodeType.Text Or node.NodeType = XmlNodeType.CDATA Then text &= node.Value
@@ -312,10 +287,6 @@ Public MustInherit Class TextHolder
     End Property
 
     Public ReadOnly Property Tables() As Objects
-        Get
-            Return New Objects(tableList, document.tables)
-        End Get
-    End Property
 
     Public Sub [Select](ByVal options As idSelectionOptions)
         document.SelectObjects(New Object() {Me})
@@ -378,6 +349,8 @@ Public Class Table
 
     Friend Sub New(ByVal el As XmlElement, ByVal parent As Object, ByVal document As Document)
         MyBase.New(IdOf(el), parent)
+        Rows = New Objects(rowList)
+        Cells = New Objects(cellList)
         document.tables.Add(Me)
         For Each child As XmlNode In el.ChildNodes
             If child.Name = "Row" Then
@@ -389,16 +362,7 @@ Public Class Table
     End Sub
 
     Public ReadOnly Property Rows() As Objects
-        Get
-            Return New Objects(rowList)
-        End Get
-    End Property
-
     Public ReadOnly Property Cells() As Objects
-        Get
-            Return New Objects(cellList)
-        End Get
-    End Property
 End Class
 
 Public Class Row
@@ -407,16 +371,13 @@ Public Class Row
 
     Friend Sub New(ByVal el As XmlElement, ByVal table As Table, ByVal document As Document)
         MyBase.New(0, table)
+        Cells = New Objects(cellList)
         For Each child As XmlNode In el.ChildNodes
             If child.Name = "Cell" Then cellList.Add(New Cell(child, Me, document))
         Next
     End Sub
 
     Public ReadOnly Property Cells() As Objects
-        Get
-            Return New Objects(cellList)
-        End Get
-    End Property
 End Class
 
 Public Class Cell
