@@ -7,6 +7,8 @@ Imports System.Diagnostics
 Public Class Form5
 
     Private Sub Form5_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        'Load で終了した場合（Mono は閉じたフォームにも Shown を送る）
+        If Me.IsDisposed Then Exit Sub
         Me.Refresh()
         Application.DoEvents()
         System.Threading.Thread.Sleep(5000)

@@ -70,6 +70,26 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ARefusedStartEndsWithoutTheMainWindow()
+        NewProfile()
+        LoadSplash().Dispose()
+        File.Delete(ResFile())
+        Dim opened As New List(Of Form)
+        Using dialogs As New Dialogs(DialogResult.OK, New Action(Of Form)(
+            Sub(form)
+                opened.Add(form)
+                form.Close()
+            End Sub))
+            Dim splash As New Form5
+            splash.Show()
+            Application.DoEvents()
+            Assert.StartsWith("OverflowCheckerを再起動してください。", Assert.Single(dialogs.Texts))
+            Assert.True(splash.IsDisposed)
+        End Using
+        Assert.Empty(opened)
+    End Sub
+
+    <Fact>
     Public Sub RegistrationIdMenuWritesThisMachinesIdFile()
         Dim main As Form1 = StartMainWindow()
         Dim folder As String = Directory.GetCurrentDirectory()
