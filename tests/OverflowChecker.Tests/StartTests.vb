@@ -82,7 +82,6 @@ Public Class StartTests
             End Sub))
             Dim splash As New Form5
             splash.Show()
-            Application.DoEvents()
             Assert.StartsWith("OverflowCheckerを再起動してください。", Assert.Single(dialogs.Texts))
             Assert.True(splash.IsDisposed)
         End Using
