@@ -80,6 +80,7 @@ Public Class Form1
                 chkRtn = CStr(MsgBox("InDesignのバージョンがCS2ではないものと思われます。" & vbCrLf & vbCrLf & _
                                      "このバージョンのOverflowCheckerはCS2用になっています。" & vbCrLf & vbCrLf & _
                                      "InDesignのバージョンをご確認してください。", MsgBoxStyle.Critical))
+                フォームの表示を戻す()
                 Exit Sub
             End If
         Catch ex As Exception          '例外が発生した時の処理　
@@ -625,6 +626,7 @@ Public Class Form1
             myTextFrames = myApp.ActiveDocument.TextFrames
 
             exitFlag = 0                                     '処理終了フラグを初期化
+            errFlag = 0                                      'エラーフラグを初期化
             selectFlag = 0
 
             MenuStrip1.Enabled = False                       'メニュー項目無効化
@@ -640,6 +642,7 @@ Public Class Form1
                                      "同じドキュメントが最前面（アクティブ）になっていなければなりません。" & vbCrLf & vbCrLf & _
                                      "処理を中断します。", MsgBoxStyle.Critical))
                 errFlag = 1
+                MenuStrip1.Enabled = True
                 Exit Sub
             End If
 
@@ -858,6 +861,7 @@ Public Class Form1
                 MenuStrip1.Enabled = True
             End If
         End Try
+        If errFlag = 1 Then Exit Sub                     'エラーを表示した時は完了表示をしない
         Label2.Text = "あふれ箇所表示完了..."
         Label2.ForeColor = Color.Blue
         Me.Refresh()
@@ -937,6 +941,7 @@ Public Class Form1
                             checkTable = myCells(cellNo).Tables
                             If checkTable.Count <> 0 Then
                                 allTableCheck(checkTable)     'また新しい「すべてのテーブルのあふれチェック」関数をコール
+                                If stopFlag = 1 Then Exit Function
                             End If
                         End If
                     Next cellNo
@@ -1198,6 +1203,7 @@ Public Class Form1
 
         Dim AboutBox1Obj As New AboutBox1
         AboutBox1Obj.ShowDialog()
+        AboutBox1Obj.Dispose()
 
     End Sub
 
@@ -1216,6 +1222,7 @@ Public Class Form1
         Else
             Dim LoginForm1Obj As New LoginForm1
             LoginForm1Obj.ShowDialog()
+            LoginForm1Obj.Dispose()
             Exit Sub
         End If
     End Sub

@@ -22,10 +22,12 @@ Public Class Form6
     End Sub
 
     ''' <summary>
-    ''' A click on a different node raises both this and AfterSelect, so that page is built once
-    ''' from each handler. Each build starts with Clear, so the result is the same page.
+    ''' Rebuilds the page only for a click on the selected node. A click on a different node's
+    ''' expand sign or a right-click leaves the selection, and so the shown page, as they are; a
+    ''' click that selects a node gets its page from AfterSelect.
     ''' </summary>
     Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
+        If e.Node IsNot TreeView1.SelectedNode Then Exit Sub
         ' Same Name key as AfterSelect, so both paths reach the same Case.
         tempNodeName = e.Node.Name
         ツリービューセット()
