@@ -29,7 +29,7 @@ Partial Class Form1
         Me.CheckBox2 = New System.Windows.Forms.CheckBox
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.処理モードToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.総合ヘルプToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.バージョン情報ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ユーザー登録ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -137,16 +137,16 @@ Partial Class Form1
         '
         'ToolStripMenuItem1
         '
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.処理モードToolStripMenuItem, Me.ToolStripSeparator1, Me.バージョン情報ToolStripMenuItem})
+        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.総合ヘルプToolStripMenuItem, Me.ToolStripSeparator1, Me.バージョン情報ToolStripMenuItem})
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(62, 20)
         Me.ToolStripMenuItem1.Text = "ヘルプ(&H)"
         '
-        '処理モードToolStripMenuItem
+        '総合ヘルプToolStripMenuItem
         '
-        Me.処理モードToolStripMenuItem.Name = "処理モードToolStripMenuItem"
-        Me.処理モードToolStripMenuItem.Size = New System.Drawing.Size(210, 22)
-        Me.処理モードToolStripMenuItem.Text = "OverflowChecker総合ヘルプ"
+        Me.総合ヘルプToolStripMenuItem.Name = "総合ヘルプToolStripMenuItem"
+        Me.総合ヘルプToolStripMenuItem.Size = New System.Drawing.Size(210, 22)
+        Me.総合ヘルプToolStripMenuItem.Text = "OverflowChecker総合ヘルプ"
         '
         'ToolStripSeparator1
         '
@@ -334,7 +334,7 @@ Partial Class Form1
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 処理モードToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 総合ヘルプToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents バージョン情報ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox

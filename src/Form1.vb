@@ -1187,7 +1187,7 @@ Public Class Form1
     '				-----------------------------				-------------------------		--------------------------
     '				-----------------------------				-------------------------		---------------------------------
 
-    Private Sub ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 処理モードToolStripMenuItem.Click
+    Private Sub 総合ヘルプToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 総合ヘルプToolStripMenuItem.Click
         'ヘルプ表示ボタン
 
         menuSelect = 1

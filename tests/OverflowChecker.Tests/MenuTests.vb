@@ -12,7 +12,7 @@ Public Class MenuTests
                     page = help.RichTextBox1.Text
                     help.Close()
                 End Sub))
-                main.処理モードToolStripMenuItem.PerformClick()
+                main.総合ヘルプToolStripMenuItem.PerformClick()
             End Using
             Assert.StartsWith(" ■正規登録方法■", page)
             Assert.Contains("３．上記のユーザーIDとライセンスキーを使っての正規登録", page)
