@@ -9,7 +9,7 @@ Public Class Form1
     ''' <summary>
     ''' Progress percentage for ProgressBar1, held between 0 and 100 before it is assigned.
     ''' </summary>
-    Private tempV As Integer
+    Private progressPercent As Integer
     Private tempS As Integer
     Private tempName As String
     Private tempIndex As Integer
@@ -319,13 +319,13 @@ Public Class Form1
 
                         checkCount = checkCount + 1
                         ' Example: 3 of 8 checked gives 37.5, which CInt rounds to 38.
-                        tempV = CInt((checkCount / allCount) * 100)
-                        If tempV > 100 Then
-                            tempV = 100
+                        progressPercent = CInt((checkCount / allCount) * 100)
+                        If progressPercent > 100 Then
+                            progressPercent = 100
                         End If
-                        ProgressBar1.Value = tempV
+                        ProgressBar1.Value = progressPercent
                         ProgressBar1.Update()
-                        Label1.Text = CStr(tempV) & "% チェック完了..."
+                        Label1.Text = CStr(progressPercent) & "% チェック完了..."
                         Label1.Update()
                     End If
 
@@ -363,13 +363,13 @@ Public Class Form1
                         End If
 
                         checkCount = checkCount + 1
-                        tempV = CInt((checkCount / allCount) * 100)
-                        If tempV > 100 Then
-                            tempV = 100
+                        progressPercent = CInt((checkCount / allCount) * 100)
+                        If progressPercent > 100 Then
+                            progressPercent = 100
                         End If
-                        ProgressBar1.Value = tempV
+                        ProgressBar1.Value = progressPercent
                         ProgressBar1.Update()
-                        Label1.Text = CStr(tempV) & "% チェック完了..."
+                        Label1.Text = CStr(progressPercent) & "% チェック完了..."
                         Label1.Update()
 
                     End If
@@ -464,20 +464,20 @@ Public Class Form1
         ' does it try to start one.
         Dim procAry As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcesses()
         Dim str As String = String.Empty
-        Dim objResult11 As Object
+        Dim inDesignFlag As Object
         'procAryの各要素をstrに追加
         For Each p2 As System.Diagnostics.Process In procAry
             str = str & p2.ProcessName & System.Environment.NewLine
         Next
-        objResult11 = 0
+        inDesignFlag = 0
         For Each p1 As System.Diagnostics.Process In procAry
             If InStr(p1.ProcessName, "InDesign") <> 0 Then
-                objResult11 = 1
+                inDesignFlag = 1
                 Exit For
             End If
         Next
 
-        If objResult11 = 0 Then
+        If inDesignFlag = 0 Then
             ' プロセス情報を設定するためのインスタンスを生成する
             Dim pInfo As New System.Diagnostics.ProcessStartInfo()
 
@@ -910,13 +910,13 @@ Public Class Form1
                         End If
 
                         checkCount = checkCount + 1
-                        tempV = CInt((checkCount / allCount) * 100)
-                        If tempV > 100 Then
-                            tempV = 100
+                        progressPercent = CInt((checkCount / allCount) * 100)
+                        If progressPercent > 100 Then
+                            progressPercent = 100
                         End If
-                        ProgressBar1.Value = tempV
+                        ProgressBar1.Value = progressPercent
                         ProgressBar1.Update()
-                        Label1.Text = CStr(tempV) & "% チェック完了..."
+                        Label1.Text = CStr(progressPercent) & "% チェック完了..."
                         Label1.Update()
                     Next cellNo
                     '------------------------------------------------------------------------------------

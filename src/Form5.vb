@@ -14,8 +14,8 @@ Public Class Form5
         System.Threading.Thread.Sleep(5000)
         Me.Refresh()
         Me.Hide()
-        Dim Form3 As New Form1
-        Form3.ShowDialog()
+        Dim Form1Obj As New Form1
+        Form1Obj.ShowDialog()
         Me.Close()
         Me.Dispose()
     End Sub
