@@ -153,7 +153,7 @@ Public Class Form1
 
             For x = 1 To itemC
                 If TypeName(myDocument.Spreads.Item(i).AllPageItems(x)) = "TextFrame" Then
-                    myTextFrame = CType(myDocument.Spreads.Item(i).AllPageItems(x), InDesign.TextFrame)
+                    myTextFrame = myDocument.Spreads.Item(i).AllPageItems(x)
 
                     textFrameCount = textFrameCount + 1
 
@@ -176,7 +176,7 @@ Public Class Form1
             itemC = myDocument.MasterSpreads.Item(i).AllPageItems.Count
             For x = 1 To itemC
                 If TypeName(myDocument.MasterSpreads.Item(i).AllPageItems(x)) = "TextFrame" Then
-                    myTextFrame = CType(myDocument.MasterSpreads.Item(i).AllPageItems(x), InDesign.TextFrame)
+                    myTextFrame = myDocument.MasterSpreads.Item(i).AllPageItems(x)
 
                     textFrameCount = textFrameCount + 1
 
@@ -221,7 +221,7 @@ Public Class Form1
                 itemC = myDocument.Spreads.Item(i).AllPageItems.Count
                 For x = 1 To itemC
                     If TypeName(myDocument.Spreads.Item(i).AllPageItems(x)) = "TextFrame" Then
-                        myTextFrame = CType(myDocument.Spreads.Item(i).AllPageItems(x), InDesign.TextFrame)
+                        myTextFrame = myDocument.Spreads.Item(i).AllPageItems(x)
 
                         myTable = myTextFrame.Tables
                         If myTable.Count <> 0 Then
@@ -261,7 +261,7 @@ Public Class Form1
                 itemC = myDocument.MasterSpreads.Item(i).AllPageItems.Count
                 For x = 1 To itemC
                     If TypeName(myDocument.MasterSpreads.Item(i).AllPageItems(x)) = "TextFrame" Then
-                        myTextFrame = CType(myDocument.MasterSpreads.Item(i).AllPageItems(x), InDesign.TextFrame)
+                        myTextFrame = myDocument.MasterSpreads.Item(i).AllPageItems(x)
 
                         myTable = myTextFrame.Tables
                         If myTable.Count <> 0 Then
@@ -313,7 +313,7 @@ Public Class Form1
                         If myDocument.Spreads.Item(i).AllPageItems(x).Overflows = True And flag1 = 1 Then
                             ' The preview is the first 12 characters of the frame contents. 配列収め
                             ' reads it from tempStr, so tempStr must be set just before the call.
-                            tempStr = Mid(CType(myDocument.Spreads.Item(i).AllPageItems(x).Contents, String), 1, 12)
+                            tempStr = Mid(myDocument.Spreads.Item(i).AllPageItems(x).Contents, 1, 12)
                             配列収め("", "", "", tempStr)
                         End If
 
@@ -325,7 +325,7 @@ Public Class Form1
                         End If
                         ProgressBar1.Value = progressPercent
                         ProgressBar1.Update()
-                        Label1.Text = CStr(progressPercent) & "% チェック完了..."
+                        Label1.Text = progressPercent & "% チェック完了..."
                         Label1.Update()
                     End If
 
@@ -358,7 +358,7 @@ Public Class Form1
                         End If
                         If myDocument.MasterSpreads.Item(i).AllPageItems(x).Overflows = True And flag1 = 1 Then
 
-                            tempStr = Mid(CType(myDocument.MasterSpreads.Item(i).AllPageItems(x).Contents, String), 1, 12)
+                            tempStr = Mid(myDocument.MasterSpreads.Item(i).AllPageItems(x).Contents, 1, 12)
                             配列収め("", "", "", tempStr)
                         End If
 
@@ -369,7 +369,7 @@ Public Class Form1
                         End If
                         ProgressBar1.Value = progressPercent
                         ProgressBar1.Update()
-                        Label1.Text = CStr(progressPercent) & "% チェック完了..."
+                        Label1.Text = progressPercent & "% チェック完了..."
                         Label1.Update()
 
                     End If
@@ -402,7 +402,7 @@ Public Class Form1
         '------------------------------------------------------------------------------------
 
         If overflowC > 0 Then
-            Label6.Text = "あふれ検出された数は" & "　" & CStr(overflowC) & "　箇所でした。"
+            Label6.Text = "あふれ検出された数は" & "　" & overflowC & "　箇所でした。"
             ' AllowUserToAddRows is off, so Rows.Clear leaves no rows (Mono drops values set on the
             ' blank new row). Adding ac rows therefore gives exactly ac rows to fill.
             For i = 1 To ac         '　データグリッドビュー１に行を追加
@@ -415,12 +415,12 @@ Public Class Form1
                     ' Each pass halves every run of dashes, so the "----" and "---------"
                     ' separators both end as one dash. Example: 9 dashes become 5, then 3, 2 and
                     ' 1. Dash runs inside the preview text are collapsed as well.
-                    tempStr = Replace(CStr(tempStr), "--", "-")   '二重になった吹き出し記号は１つにする
+                    tempStr = Replace(tempStr, "--", "-")   '二重になった吹き出し記号は１つにする
                 Next j
                 '
-                j = InStr(1, CStr(tempStr), "-")                              '特定文字が何文字目に現れるかを調べる
-                DataGridView1.Rows(i - 1).Cells(0).Value = Mid(CStr(tempStr), 1, j - 1)   '最初の列に、オブジェクトのタイプをセット
-                DataGridView1.Rows(i - 1).Cells(1).Value = Mid(CStr(tempStr), (j + 1))    '二列目に、あふれ部分の文字列をセット
+                j = InStr(1, tempStr, "-")                              '特定文字が何文字目に現れるかを調べる
+                DataGridView1.Rows(i - 1).Cells(0).Value = Mid(tempStr, 1, j - 1)   '最初の列に、オブジェクトのタイプをセット
+                DataGridView1.Rows(i - 1).Cells(1).Value = Mid(tempStr, (j + 1))    '二列目に、あふれ部分の文字列をセット
                 '
             Next i
         Else
@@ -657,14 +657,14 @@ Public Class Form1
             '------------------------------------------------------------------------------------
             '--------------------2-----テキストフレーム又はテーブル単体の場合の処理--------------------------------------
             '------------------------------------------------------------------------------------
-            If CDbl(Mid(CStr(tempStr), 1, InStr(1, CStr(tempStr), ",") - 1)) = 0 Then      '本体のID番号が　0  なら
-                tempStrId = Mid(CStr(tempStr), InStr(1, CStr(tempStr), ",") + 1)     'tempStrからIDを取得
+            If CDbl(Mid(tempStr, 1, InStr(1, tempStr, ",") - 1)) = 0 Then      '本体のID番号が　0  なら
+                tempStrId = Mid(tempStr, InStr(1, tempStr, ",") + 1)     'tempStrからIDを取得
 
                 myAllPageItems = myDocument.AllPageItems               'AllPageItemsを		( その他　taget のみ )
                 ' selectErrFlag stays 1 until the selection succeeds. A COM error raised by the
                 ' lookup or Select is then reported as "object not found".
                 selectErrFlag = 1                                      '選択エラーフラグを１に（エラーのキャッチのため）
-                myTextFrame = CType(myDocument.TextFrames.ItemByID(CInt(tempStrId)), InDesign.TextFrame)
+                myTextFrame = myDocument.TextFrames.ItemByID(CInt(tempStrId))
                 myTextFrame.Select(InDesign.idSelectionOptions.idReplaceWith)    'テキストフレームを選択状態にする
                 selectErrFlag = 0                                     '選択エラーフラグをクリア
 
@@ -768,15 +768,15 @@ Public Class Form1
                 End If
             Else
 
-                tempStrParentId = Mid(CStr(tempStr), 1, InStr(1, CStr(tempStr), ",") - 1)    '親オブジェクトのIDを取得
-                tempStrId = Mid(CStr(tempStr), InStr(CStr(tempStr), ",") + 1)                'オブジェクトのIDを取得
+                tempStrParentId = Mid(tempStr, 1, InStr(1, tempStr, ",") - 1)    '親オブジェクトのIDを取得
+                tempStrId = Mid(tempStr, InStr(tempStr, ",") + 1)                'オブジェクトのIDを取得
                 selectErrFlag = 1                                                            '選択エラーフラグを１に（エラーのキャッチのため）
 
                 For i = 1 To myDocument.Spreads.Count
                     itemC = myDocument.AllPageItems.Count
                     For x = 1 To itemC
                         If TypeName(myDocument.AllPageItems.Item(x)) = "TextFrame" Then
-                            myTextFrame = CType(myDocument.AllPageItems.Item(x), InDesign.TextFrame)
+                            myTextFrame = myDocument.AllPageItems.Item(x)
                             myTable = myTextFrame.Tables                               'テキストフレーム中のオブジェクトを取得
                             If myTable.Count <> 0 Then
                                 For f = 1 To myTable.Count
@@ -802,7 +802,7 @@ Public Class Form1
                                 Next f
                             End If
                             If exitFlag = 1 Then
-                                mySelection = CType(myDocument.Selection, Object)
+                                mySelection = myDocument.Selection
                                 マスター表示の判定()
 
                                 myLayoutWindowSelect = myApp.LayoutWindows.Item(1).selection
@@ -916,7 +916,7 @@ Public Class Form1
                         End If
                         ProgressBar1.Value = progressPercent
                         ProgressBar1.Update()
-                        Label1.Text = CStr(progressPercent) & "% チェック完了..."
+                        Label1.Text = progressPercent & "% チェック完了..."
                         Label1.Update()
                     Next cellNo
                     '------------------------------------------------------------------------------------
@@ -1022,8 +1022,8 @@ Public Class Form1
         myArray(ac) = parentIdNo & "," & idNo               　　                     'xの値が１行目として記録されて行くIDを記録
 
         ' Line breaks become ¶ so the preview stays on one grid line.
-        tempStr = Replace(CStr(tempStr), vbCr, "¶")
-        tempStr = Replace(CStr(tempStr), vbLf, "¶")
+        tempStr = Replace(tempStr, vbCr, "¶")
+        tempStr = Replace(tempStr, vbLf, "¶")
         ' A parent ID of 0 is the text frame marker that the click handler also relies on.
         If parentIdNo = 0 Then
             myArrayDisp(ac) = "TextFrame " & "----" & tempStr    '　親オブジェクトがない場合はテキストフレームモード　
@@ -1070,7 +1070,7 @@ Public Class Form1
     Public Sub マスター表示の判定()
 
         ' Climbs until it reaches a spread, page, master spread or the document.
-        parentItem = CType(mySelection(1).Parent, Object)
+        parentItem = mySelection(1).Parent
         Do While ((TypeName(parentItem)) <> "Spread" And TypeName(parentItem) <> "Page" And _
                   TypeName(parentItem) <> "MasterSpread" And TypeName(parentItem) <> "Document")
             parentItem = parentItem.Parent
