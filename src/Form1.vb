@@ -10,11 +10,7 @@ Public Class Form1
     ''' Progress percentage for ProgressBar1, held between 0 and 100 before it is assigned.
     ''' </summary>
     Private progressPercent As Integer
-    Private tempS As Integer
     Private tempName As String
-    Private tempIndex As Integer
-    Private idZoomOptions As InDesign.idZoomOptions
-    Private tempPage As InDesign.Page
     Private tempPcount As Integer
     Private tempPwidth As Integer
     Private tempPheight As Integer
@@ -463,12 +459,7 @@ Public Class Form1
         ' Looks for any running process whose name contains "InDesign". Only when none is found
         ' does it try to start one.
         Dim procAry As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcesses()
-        Dim str As String = String.Empty
         Dim inDesignFlag As Object
-        'procAryの各要素をstrに追加
-        For Each p2 As System.Diagnostics.Process In procAry
-            str = str & p2.ProcessName & System.Environment.NewLine
-        Next
         inDesignFlag = 0
         For Each p1 As System.Diagnostics.Process In procAry
             If InStr(p1.ProcessName, "InDesign") <> 0 Then
@@ -498,8 +489,7 @@ Public Class Form1
 
             ' アプリケーションを起動する
             Try
-                Dim objResult12 As System.Diagnostics.Process
-                objResult12 = System.Diagnostics.Process.Start(pInfo)
+                System.Diagnostics.Process.Start(pInfo)
             Catch ex As Exception
                 chkRtn = CStr(MsgBox("InDesignを起動しようとした時にエラーが起きました。" & vbCrLf & vbCrLf & _
                                      "InDesignが起動できる環境かどうかを、ご確認ください。", MsgBoxStyle.Critical))
@@ -508,9 +498,6 @@ Public Class Form1
         End If
 
         Try
-
-            Dim newRadio1 As New RadioButton            'ラジオボタンオブジェクトを作成
-            Dim newRadio2 As New RadioButton            'ラジオボタンオブジェクトを作成
 
             ProgressBar1.Value = 0      'プログレスバー初期化
             Label1.Text = ""            'Label1.Textに空文字をセット
