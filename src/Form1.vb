@@ -103,13 +103,13 @@ Public Class Form1
         End If
 
         If RadioButton2.Checked = True Then
-            ' MsgBox returns 7 for No. DefaultButton2 makes No the default answer.
+            ' DefaultButton2 makes No the default answer.
             chkRtn = CStr(MsgBox("チェックモードが 【選択チェックモード】 になっています。" & vbCrLf & vbCrLf & _
                                  "通常での推奨のチェックモードは 【完全チェックモード】 です。" & vbCrLf & vbCrLf & _
                                  "【選択チェックモード】 は、【完全チェックモード】 ではデータ量が多すぎて、チェックに時間がかかるなどの理由があるときにのみ、ご使用ください。" & vbCrLf & vbCrLf & _
                                  "【選択チェックモード】 では、チェックするオブジェクトを絞るため、あふれチェックが不完全になってしまう可能性もあります。" & vbCrLf & vbCrLf & vbCrLf & _
                                  "このまま 【選択チェックモード】 でチェックを開始してもよろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2))
-            If chkRtn = 7 Then
+            If chkRtn = vbNo Then
                 フォームの表示を戻す()
                 Exit Sub
             End If
@@ -1116,14 +1116,14 @@ Public Class Form1
 
     ''' <summary>
     ''' Called from inside the scan loops. DoEvents lets a pending Button2 click set stopFlag first.
-    ''' On Yes (MsgBox 6) stopFlag stays 1 and the controls are restored, so the caller ends the
+    ''' On Yes stopFlag stays 1 and the controls are restored, so the caller ends the
     ''' run. On No the flag is cleared and the scan goes on.
     ''' </summary>
     Public Sub 処理の中断()
         Windows.Forms.Application.DoEvents()
         If stopFlag = 1 Then
             result = CStr(MsgBox("チェックを中断しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question))
-            If result = 6 Then                  'はいを選んだ場合
+            If result = vbYes Then                  'はいを選んだ場合
                 result = CStr(MsgBox("中断しました。", MsgBoxStyle.Information))
 
                 Button1.Enabled = True                   'ボタン使用可能
@@ -1169,7 +1169,7 @@ Public Class Form1
     End Sub
 
 
-#Region "4メニュー部分　"
+#Region "メニュー部分"
 
     '				-----------------------------				-------------------------		--------------------------
     '				-----------------------------				-------------------------		---------------------------------
