@@ -942,17 +942,17 @@ Public Class Form1
 
     ''' <summary>
     ''' Records one overflow as the key "parentId,id" in myArray and as "Type-preview" in
-    ''' myArrayDisp. An a of "" means a text frame, whose item is found from the caller's i, x and
-    ''' pageFlag, with parent ID 0. For "Cell", idNo and parentIdNo must already be set by the
-    ''' caller.
+    ''' myArrayDisp. An objectType of "" means a text frame, whose item is found from the caller's
+    ''' i, x and pageFlag, with parent ID 0. For "Cell", idNo and parentIdNo must already be set by
+    ''' the caller.
     ''' </summary>
-    Public Sub 配列収め(ByVal a As Object, ByVal b As Object, ByVal c As Object, ByVal d As Object)
+    Public Sub 配列収め(ByVal objectType As Object, ByVal objectId As Object, ByVal parentId As Object, ByVal preview As Object)
 
         '                            -----------------------------------------------------------------------------------------
         '                            -----------------------------------------重複のチェック-------------------------------------
         '                            -----------------------------------------------------------------------------------------
         If overflowC > 0 Then
-            Select Case a
+            Select Case objectType
                 Case ""
                     If pageFlag = 1 Then
                         myItem = myDocument.Spreads.Item(i).AllPageItems(x)
@@ -986,7 +986,7 @@ Public Class Form1
         ReDim Preserve myArrayDisp(ac)                '   配列の要素数を変更（再設定）
         ReDim Preserve myArrayTable(ac)
 
-        Select Case a
+        Select Case objectType
             Case ""                   'テキストフレーム又はテーブルの場合
                 If pageFlag = 1 Then
                     myItem = myDocument.Spreads.Item(i).AllPageItems(x)
